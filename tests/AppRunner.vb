@@ -25,7 +25,16 @@ Public NotInheritable Class AppRunner
         Ui = New Thread(Sub() main(New String() {})) With {.IsBackground = True}
         Ui.SetApartmentState(ApartmentState.STA)
         Ui.Start()
-        Form = WaitFor(Function() OpenForms().FirstOrDefault(Function(f) f.Name = "Form1" AndAlso f.Visible AndAlso Not before.Contains(f)))
+        Form = WaitFor(Function() OpenForms().FirstOrDefault(Function(f) f.Name = "Form1" AndAlso Not before.Contains(f) AndAlso
+                                                                    CBool(Field(f, "shown_raised").GetValue(f))))
+        ' Mono's WindowsFormsSynchronizationContext posts through one shared control, made on the
+        ' first window thread of the process: once that program has ended, the completions of
+        ' WebClient and BackgroundWorker would go nowhere. This program's thread takes it over.
+        Run(Sub()
+                Dim marshaling As New Control()
+                marshaling.CreateControl()
+                GetType(WindowsFormsSynchronizationContext).GetField("invoke_control", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, marshaling)
+            End Sub)
         Watcher = New Timer(AddressOf AnswerDialogs, Nothing, 100, 100)
     End Sub
 
@@ -80,6 +89,7 @@ Public NotInheritable Class AppRunner
 
     Private Sub AnswerDialogs(state As Object)
         For Each dialog In OpenForms()
+
             Dim kind As String = dialog.GetType().Name
             If (kind <> "MessageBoxForm" AndAlso kind <> "DialogForm") OrElse Not dialog.Visible Then Continue For
             SyncLock Answered

@@ -107,6 +107,7 @@ Partial Class Form1
         Me.LbProgression.Name = "LbProgression"
         Me.LbProgression.Size = New System.Drawing.Size(374, 18)
         Me.LbProgression.TabIndex = 60
+        Me.LbProgression.Tag = " / "
         Me.LbProgression.Text = "Progression"
         Me.LbProgression.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
@@ -118,6 +119,7 @@ Partial Class Form1
         Me.tCtrlSettings2Update_lblTime.Name = "tCtrlSettings2Update_lblTime"
         Me.tCtrlSettings2Update_lblTime.Size = New System.Drawing.Size(151, 17)
         Me.tCtrlSettings2Update_lblTime.TabIndex = 61
+        Me.tCtrlSettings2Update_lblTime.Tag = "Temps restant - "
         Me.tCtrlSettings2Update_lblTime.Text = "Temps restant - 00:00:00"
         '
         'Form1

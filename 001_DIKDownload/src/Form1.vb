@@ -96,7 +96,7 @@ Public Class Form1
 
         If CkLauncher.Checked Then
             Threading.Thread.Sleep(1000)
-            Process.Start("explorer.exe", LbChemin.Text & "\Deployment_Ium_Kit")
+            Process.Start("explorer.exe", """" & LbChemin.Text & "\Deployment_Ium_Kit""")
 
             Threading.Thread.Sleep(100)
             Close()

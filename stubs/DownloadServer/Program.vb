@@ -48,7 +48,7 @@ Module Program
                     request = ReadRequest(stream)
                 End While
             End Using
-        Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is AuthenticationException OrElse TypeOf ex Is ObjectDisposedException
+        Catch ex As Exception ' a connection that fails or is cut ends alone; the server goes on
             Console.WriteLine("connection ended: " & ex.Message)
         End Try
     End Sub
