@@ -68,8 +68,18 @@ Public NotInheritable Class AppRunner
 
     ''' <summary>Waits until a condition read on the window's thread holds.</summary>
     Public Sub Until(condition As Func(Of Boolean), Optional seconds As Integer = 60)
-        WaitFor(Function() [Get](condition), seconds)
+        Try
+            WaitFor(Function() [Get](condition), seconds)
+        Catch ex As TimeoutException
+            Throw New TimeoutException(ex.Message & "; the window shows: " & [Get](Function() Shown(Form)) & "; messages: " & MessagesText())
+        End Try
     End Sub
+
+    ''' <summary>The texts of the visible labels, for the message of a wait that timed out.</summary>
+    Private Shared Function Shown(parent As Control) As String
+        Return String.Join(" | ", parent.Controls.Cast(Of Control).Where(Function(c) c.Visible).
+            Select(Function(c) If(TypeOf c Is Label, c.Text, Shown(c))).Where(Function(t) t <> ""))
+    End Function
 
     Public Function MessagesText() As String
         SyncLock Messages

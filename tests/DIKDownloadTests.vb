@@ -32,7 +32,7 @@ Public Class DIKDownloadTests
             Assert.Equal("Téléchargement terminé : " & Folder, app.MessagesText())
             Assert.True(File.Exists(Path.Combine(Folder, "Deployment_Ium_Kit", "README.txt")))
             Assert.Equal(New FileInfo(Path.Combine(Folder, "Deployment_IumKit_x64_SFX.exe")).Length,
-                         New FileInfo(Path.Combine(Environment.GetEnvironmentVariable("PATH").Split(":"c)(0), "Deployment_IumKit_x64_SFX.exe")).Length)
+                         New FileInfo("../../../../stubs/bin/Deployment_IumKit_x64_SFX.exe").Length)
             Assert.Equal(100, app.Get(Function() form.PgBar.Value))
             Assert.Matches("^Temps restant - \d\d:\d\d:\d\d$", app.Get(Function() form.tCtrlSettings2Update_lblTime.Text))
             Assert.Matches("^\d+ Ko / \d+ Ko \([\d,.]+ [KMG]o/s\)$", app.Get(Function() form.LbProgression.Text))
@@ -42,10 +42,12 @@ Public Class DIKDownloadTests
 
     <Fact>
     Sub CheckedBoxOpensTheKitFolderAndCloses()
+        Dim log As String = SetupPatchium.Record("explorer.exe")
         Using app = Start()
             app.Run(Sub() CType(app.Form, Form1).BtnDLDIK.PerformClick())
             AppRunner.WaitFor(Function() app.Form.IsDisposed)
             Assert.True(Directory.Exists(Path.Combine(Folder, "Deployment_Ium_Kit")))
+            Assert.Equal(Folder & "\Deployment_Ium_Kit", File.ReadAllText(log).Trim())
             Assert.Empty(app.Messages)
         End Using
     End Sub

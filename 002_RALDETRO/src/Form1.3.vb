@@ -350,7 +350,7 @@ Partial Public Class Form1
     Private Sub BWorkDet_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BWorkDet.DoWork
         Dim mon_args As String = ""
 
-        mon_args = " /Get-WimInfo /WIMFILE:" & TxtProjet.Text & "\sources\install.wim"
+        mon_args = " /Get-WimInfo /WIMFILE:""" & TxtProjet.Text & "\sources\install.wim"""
         Me.TxtDet.Text = Me.StartProc("dism.exe", mon_args)
 
 

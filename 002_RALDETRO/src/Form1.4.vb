@@ -244,7 +244,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub BtnOpenRelease_Click(sender As Object, e As EventArgs) Handles BtnOpenRelease.Click
-        Process.Start("explorer.exe", Projet_path)
+        Process.Start("explorer.exe", """" & Projet_path & """")
     End Sub
 
     Private Sub BtnOpenMount_Click(sender As Object, e As EventArgs) Handles BtnOpenMount.Click

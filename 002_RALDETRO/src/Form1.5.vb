@@ -137,7 +137,7 @@ Partial Public Class Form1
 
         LbStatus.Text = "Copy in progress... (System32\Sys\unattendXML)"
 
-        My.Computer.FileSystem.CopyFile(Application.StartupPath & "\bin\Windows\System32\Sysprep\unattend.xml",
+        FileIO.FileSystem.CopyFile(Application.StartupPath & "\bin\Windows\System32\Sysprep\unattend.xml",
                                         Projet_path & "\Release\sources\$OEM$\$$\System32\Sysprep\unattend.xml", Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
 
 
@@ -148,22 +148,22 @@ Partial Public Class Form1
 
         LbStatus.Text = "Copy in progress... (SetupComplete)"
 
-        My.Computer.FileSystem.CopyFile(Application.StartupPath & "\bin\Windows\Setup\Scripts\setupcomplete.cmd",
+        FileIO.FileSystem.CopyFile(Application.StartupPath & "\bin\Windows\Setup\Scripts\setupcomplete.cmd",
                                         Projet_path & "\Release\sources\$OEM$\$$\Setup\Scripts\setupcomplete.cmd", Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
 
         LbStatus.Text = "Copy in progress... (Batch_Runonce)"
 
-        My.Computer.FileSystem.CopyFile(Application.StartupPath & "\bin\Windows\Setup\Scripts\bin\batch_runonce.cmd",
+        FileIO.FileSystem.CopyFile(Application.StartupPath & "\bin\Windows\Setup\Scripts\bin\batch_runonce.cmd",
                                         Projet_path & "\Release\sources\$OEM$\$$\Setup\Scripts\bin\batch_runonce.cmd", Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
 
         LbStatus.Text = "Copy in progress... (Regedit)"
 
-        My.Computer.FileSystem.CopyFile(Application.StartupPath & "\bin\Windows\Setup\Scripts\bin\regedit.reg",
+        FileIO.FileSystem.CopyFile(Application.StartupPath & "\bin\Windows\Setup\Scripts\bin\regedit.reg",
                                         Projet_path & "\Release\sources\$OEM$\$$\Setup\Scripts\bin\regedit.reg", Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
 
         LbStatus.Text = "Copy in progress... (Regedit_Runonce)"
 
-        My.Computer.FileSystem.CopyFile(Application.StartupPath & "\bin\Windows\Setup\Scripts\bin\regedit_runonce.reg",
+        FileIO.FileSystem.CopyFile(Application.StartupPath & "\bin\Windows\Setup\Scripts\bin\regedit_runonce.reg",
                                         Projet_path & "\Release\sources\$OEM$\$$\Setup\Scripts\bin\regedit_runonce.reg", Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
 
         LbStatus.Text = "Copy in progress... (IumOOBE Langs)"

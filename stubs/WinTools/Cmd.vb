@@ -8,8 +8,8 @@ Module Cmd
             Console.WriteLine("cmd stand-in: only /c rmdir is known")
             Return 1
         End If
-        Dim flags = words.Skip(1).Where(Function(w) w.StartsWith("/")).Select(Function(w) w.ToLowerInvariant()).ToList()
-        Dim target As String = words.Skip(1).FirstOrDefault(Function(w) Not w.StartsWith("/") AndAlso w.Trim() <> "")
+        Dim flags = words.Skip(1).Select(Function(w) w.ToLowerInvariant()).Where(Function(w) w = "/s" OrElse w = "/q").ToList()
+        Dim target As String = words.Skip(1).FirstOrDefault(Function(w) Not flags.Contains(w.ToLowerInvariant()) AndAlso w.Trim() <> "")
         If target Is Nothing Then
             Console.WriteLine("The syntax of the command is incorrect.")
             Return 1

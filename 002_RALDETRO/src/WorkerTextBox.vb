@@ -1,0 +1,18 @@
+''' <summary>
+''' The console (TxtCons) and details (TxtDet) boxes are written by the BackgroundWorkers. Under Mono
+''' a TextBox whose text is set from a thread other than its window's deadlocks on the display, so
+''' the text is set on the window's thread.
+''' </summary>
+Public Class WorkerTextBox
+    Inherits TextBox
+
+    Public Overrides Property Text As String
+        Get
+            Return MyBase.Text
+        End Get
+        Set(value As String)
+            If InvokeRequired Then Invoke(Sub() MyBase.Text = value) Else MyBase.Text = value
+        End Set
+    End Property
+
+End Class
