@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
 # Builds both programs, the stand-ins of stubs/ and the tests, and lays the stand-ins out:
-# stubs/bin/ (put on PATH by stubs/run.sh) gets dism.exe, DISM.exe, cmd.exe, reg.exe, explorer.exe,
+# stubs/bin/ (put on PATH by stubs/run.sh) gets dism.exe, DISM.exe, cmd.exe, reg (and reg.exe), explorer.exe,
 # xdg-open and the kit; 002's bin\ (and the tests', from where they run it) gets 7z.exe and oscdimg.exe.
 # `bash build.sh test` then runs all the tests under Xvfb (with xvfb-run when no DISPLAY is set).
 set -euo pipefail
@@ -11,7 +11,7 @@ done
 tools=stubs/bin
 mkdir -p "$tools" 002_RALDETRO/src/bin/Debug/net48/bin tests/bin/Debug/net48/bin
 cp stubs/DownloadServer/bin/Debug/net48/DownloadServer.exe "$tools/"
-for name in dism.exe DISM.exe cmd.exe reg.exe Deployment_IumKit_x64_SFX.exe; do
+for name in dism.exe DISM.exe cmd.exe reg reg.exe Deployment_IumKit_x64_SFX.exe; do
     install -m 755 stubs/WinTools/bin/Debug/net48/WinTools.exe "$tools/$name"
 done
 for name in 7z.exe oscdimg.exe; do

@@ -21,6 +21,12 @@ Public NotInheritable Class AppRunner
     Private ReadOnly Answered As New HashSet(Of Form)
 
     Public Sub New(main As Action(Of String()))
+        ' A program starts with Mono's registry read afresh from its files, as a new process does:
+        ' the keys that an earlier program of this process saw may have been removed by reg.exe.
+        Dim handlers As Type = GetType(Microsoft.Win32.Registry).Assembly.GetType("Microsoft.Win32.KeyHandler")
+        For Each cache In {"key_to_handler", "dir_to_handler"}
+            CType(handlers.GetField(cache, BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), Collections.Hashtable).Clear()
+        Next
         Dim before As List(Of Form) = OpenForms()
         Ui = New Thread(Sub() main(New String() {})) With {.IsBackground = True}
         Ui.SetApartmentState(ApartmentState.STA)

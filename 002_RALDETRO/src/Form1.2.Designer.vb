@@ -30,7 +30,7 @@ Partial Class Form1
     Friend WithEvents TxtCons As TextBox
     Friend WithEvents BWorkCiso As System.ComponentModel.BackgroundWorker
     Friend WithEvents BtnSaveISO As Button
-    Friend WithEvents TxtDet As TextBox
+    Friend WithEvents TxtDet As WorkerTextBox
     Friend WithEvents TxtProjetPath As TextBox
     Friend WithEvents LbChoosWorkDir As Label
     Friend WithEvents BtnBrowsePrjt As Button

@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The console (TxtCons) and details (TxtDet) boxes are written by the BackgroundWorkers. Under Mono
 ''' a TextBox whose text is set from a thread other than its window's deadlocks on the display, so
-''' the text is set on the window's thread.
+''' the text and lines are set on the window's thread.
 ''' </summary>
 Public Class WorkerTextBox
     Inherits TextBox
@@ -12,6 +12,15 @@ Public Class WorkerTextBox
         End Get
         Set(value As String)
             If InvokeRequired Then Invoke(Sub() MyBase.Text = value) Else MyBase.Text = value
+        End Set
+    End Property
+
+    Public Shadows Property Lines As String()
+        Get
+            Return MyBase.Lines
+        End Get
+        Set(value As String())
+            If InvokeRequired Then Invoke(Sub() MyBase.Lines = value) Else MyBase.Lines = value
         End Set
     End Property
 
