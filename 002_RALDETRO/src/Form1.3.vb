@@ -277,7 +277,7 @@ Partial Public Class Form1
         ' Two boot entries (2#): p0 with etfsboot.com for BIOS and pEF with efisys.bin for UEFI.
         ' The e flag means no floppy emulation and b names the boot sector file. -u1 with
         ' -udfver102 writes a UDF 1.02 file system alongside ISO 9660.
-        mon_args = " -bootdata:2#p0,e,b" + Me.TxtProjet.Text + """\boot\etfsboot.com#pEF,e,b" + Me.TxtProjet.Text + """\efi\microsoft\boot\efisys.bin -u1 -udfver102 " + Me.TxtProjet.Text + " " + """" + Me.SaveISO.FileName + """"
+        mon_args = " -bootdata:2#p0,e,b""" + Me.TxtProjet.Text + "\boot\etfsboot.com""#pEF,e,b""" + Me.TxtProjet.Text + "\efi\microsoft\boot\efisys.bin"" -u1 -udfver102 """ + Me.TxtProjet.Text + """ """ + Me.SaveISO.FileName + """"
         Me.TxtCons.Text = Me.StartProcess(Application.StartupPath & "\bin\oscdimg.exe", mon_args)
 
         Me.Label5.Invoke(New Action(Of String)(AddressOf IsoOK), "")
