@@ -20,7 +20,7 @@ Public NotInheritable Class AppRunner
     Private ReadOnly Watcher As Timer
     Private ReadOnly Answered As New HashSet(Of Form)
 
-    Public Sub New(main As Action(Of String()))
+    Public Sub New(main As Action(Of String()), Optional culture As String = Nothing)
         ' A program starts with Mono's registry read afresh from its files, as a new process does:
         ' the keys that an earlier program of this process saw may have been removed by reg.exe.
         Dim handlers As Type = GetType(Microsoft.Win32.Registry).Assembly.GetType("Microsoft.Win32.KeyHandler")
@@ -30,6 +30,7 @@ Public NotInheritable Class AppRunner
         Dim before As List(Of Form) = OpenForms()
         Ui = New Thread(Sub() main(New String() {})) With {.IsBackground = True}
         Ui.SetApartmentState(ApartmentState.STA)
+        If culture IsNot Nothing Then Ui.CurrentCulture = New Globalization.CultureInfo(culture)
         Ui.Start()
         Form = WaitFor(Function() OpenForms().FirstOrDefault(Function(f) f.Name = "Form1" AndAlso Not before.Contains(f) AndAlso
                                                                     CBool(Field(f, "shown_raised").GetValue(f))))

@@ -22,7 +22,7 @@ Public Class ExtractionTests
     End Sub
 
     <Fact>
-    Sub WorkAreaFollowsTheChosenFolderAndTheReleaseStaysUnderIt()
+    Sub WorkAreaFollowsTheChosenFolderAndThePathButtonsShowIt()
         Using p As New SetupPatchium()
             p.App.DialogPath = p.Folder
             p.Click(p.Form.BtnBrowsePrjt)
@@ -31,6 +31,9 @@ Public Class ExtractionTests
             p.Click(p.Form.Button6)
             AppRunner.WaitFor(Function() p.App.MessagesText() <> "")
             Assert.Equal(p.Folder & "\Setuppi_Temp", p.App.MessagesText())
+            p.Click(p.Form.Button5)
+            AppRunner.WaitFor(Function() p.App.Messages.Count = 2)
+            Assert.Equal(Environment.GetEnvironmentVariable("Temp"), p.App.Messages(1))
         End Using
     End Sub
 

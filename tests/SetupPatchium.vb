@@ -12,9 +12,9 @@ Public Class SetupPatchium
     Public ReadOnly Form As Form1
     Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "patchium-" & Path.GetRandomFileName())
 
-    Public Sub New()
+    Public Sub New(Optional culture As String = Nothing)
         Directory.CreateDirectory(Folder)
-        App = New AppRunner(AddressOf RALDETRO.My.MyApplication.Main)
+        App = New AppRunner(AddressOf RALDETRO.My.MyApplication.Main, culture)
         Form = CType(App.Form, Form1)
     End Sub
 

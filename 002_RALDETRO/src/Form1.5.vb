@@ -242,7 +242,8 @@ Partial Public Class Form1
         LbStatus.Text = "Decompress"
         Dim DIKSFX_exe As String = Projet_path & "\Release\sources\$OEM$\$1\install\Deployment_IumKit_x64_SFX.exe"
         Dim p As System.Diagnostics.Process
-        p = System.Diagnostics.Process.Start(DIKSFX_exe, "-y")
+        ' The program's path is given with this system's separators: Mono reads "\$" in it as "$".
+        p = System.Diagnostics.Process.Start(DIKSFX_exe.Replace("\"c, IO.Path.DirectorySeparatorChar), "-y")
         p.WaitForExit()
 
         Threading.Thread.Sleep(1200)

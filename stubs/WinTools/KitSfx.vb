@@ -7,7 +7,7 @@ Module KitSfx
             Console.WriteLine("Deployment Ium Kit: start with -y to unpack beside this file.")
             Return 1
         End If
-        Dim kit As String = Path.Combine(Path.GetDirectoryName(Path.GetFullPath(Environment.GetCommandLineArgs()(0))), "Deployment_Ium_Kit")
+        Dim kit As String = Path.Combine(Path.GetDirectoryName(Path.GetFullPath(ToUnixPath(Environment.GetCommandLineArgs()(0)))), "Deployment_Ium_Kit")
         Directory.CreateDirectory(Path.Combine(kit, "Tools"))
         File.WriteAllText(Path.Combine(kit, "README.txt"), "Deployment Ium Kit (placeholder contents of the stand-in)" & vbLf)
         File.WriteAllText(Path.Combine(kit, "Tools", "setup.cmd"), "@echo off" & vbCrLf & "echo Deployment Ium Kit" & vbCrLf)
