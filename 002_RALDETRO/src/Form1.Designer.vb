@@ -135,7 +135,7 @@ Partial Class Form1
         Me.Button4 = New System.Windows.Forms.Button()
         Me.Button3 = New System.Windows.Forms.Button()
         Me.Button2 = New System.Windows.Forms.Button()
-        Me.LbStatus = New System.Windows.Forms.Label()
+        Me.LbStatus = New WorkerLabel()
         Me.BWorkActiv = New System.ComponentModel.BackgroundWorker()
         Me.BKWorkDelVers = New System.ComponentModel.BackgroundWorker()
         Me.TxtCons = New WorkerTextBox()
