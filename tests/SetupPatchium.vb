@@ -32,6 +32,7 @@ Public Class SetupPatchium
                 script.WaitForExit()
             End Using
             SampleIso = iso
+            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() File.Delete(iso)
         End If
         Return SampleIso
     End Function
