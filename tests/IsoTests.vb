@@ -54,7 +54,7 @@ Public Class IsoTests
             p.App.Run(Sub() p.Form.Close())
             AppRunner.WaitFor(Function() p.App.MessagesText() <> "")
             Assert.StartsWith("Vérifiez qu'il n'y ait aucune opération en cours", p.App.MessagesText())
-            Assert.False(p.App.Form.IsDisposed)
+            Assert.True(p.App.Get(Function() p.Form.Visible))
             p.App.Run(Sub() p.Form.RdBtn_Discard.Checked = True)
             p.Click(p.Form.BtnUNMNT)
             p.App.Until(Function() p.Form.LbStatus.Text = "Operation completed successfully")
