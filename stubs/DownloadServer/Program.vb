@@ -76,14 +76,13 @@ Module Program
         stream.Flush()
     End Sub
 
-    ''' <summary>Answers one GET or HEAD; returns whether the connection stays open.</summary>
+    ''' <summary>Answers one GET; returns whether the connection stays open.</summary>
     Private Function Respond(stream As Stream, request As String()) As Boolean
         Dim words As String() = request(0).Split(" "c)
         Dim target As String = If(words.Length > 1, words(1), "/")
-        If target.StartsWith("http://") Then target = New Uri(target).PathAndQuery
         Console.WriteLine(request(0))
         Dim body As Byte(), status As String, type As String = "text/html"
-        If words(0) <> "GET" AndAlso words(0) <> "HEAD" Then
+        If words(0) <> "GET" Then
             status = "405 Method Not Allowed" : body = Text.Encoding.ASCII.GetBytes("<html><body>405</body></html>")
         ElseIf target = "/" Then
             status = "200 OK" : body = Text.Encoding.ASCII.GetBytes("<html><body>OK</body></html>")
@@ -94,7 +93,7 @@ Module Program
         End If
         Answer(stream, "HTTP/1.1 " & status & vbCrLf & "Content-Type: " & type & vbCrLf &
                "Content-Length: " & body.Length & vbCrLf & vbCrLf)
-        If words(0) = "GET" Then stream.Write(body, 0, body.Length)
+        stream.Write(body, 0, body.Length)
         stream.Flush()
         Return Not request.Any(Function(h) h.ToLowerInvariant() = "connection: close")
     End Function

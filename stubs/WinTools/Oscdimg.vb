@@ -6,7 +6,6 @@ Module Oscdimg
     Function Run(args As String()) As Integer
         Dim files As New List(Of String)
         Dim boot As New List(Of String())
-        Dim label As String = "CDROM"
         For Each a In args
             If a.StartsWith("-bootdata:", StringComparison.OrdinalIgnoreCase) Then
                 For Each entry In a.Substring("-bootdata:".Length).Split("#"c).Skip(1)
@@ -14,8 +13,6 @@ Module Oscdimg
                     If at < 0 Then Return Fail("invalid -bootdata entry " & entry)
                     boot.Add({entry.Substring(0, at).ToLowerInvariant(), ToUnixPath(entry.Substring(at + 2))})
                 Next
-            ElseIf a.StartsWith("-l", StringComparison.OrdinalIgnoreCase) Then
-                label = a.Substring(2)
             ElseIf Not a.StartsWith("-") Then
                 files.Add(ToUnixPath(a))
             End If
@@ -24,7 +21,7 @@ Module Oscdimg
         Dim source As String = Path.GetFullPath(files(0)).TrimEnd("/"c), target As String = files(1)
         If Not Directory.Exists(source) Then Return Fail("could not open the source directory " & source)
         Console.WriteLine("OSCDIMG stand-in: scanning source tree " & source)
-        Dim xorrisoArgs As New List(Of String) From {"-as", "mkisofs", "-iso-level", "3", "-J", "-joliet-long", "-V", label, "-o", target}
+        Dim xorrisoArgs As New List(Of String) From {"-as", "mkisofs", "-iso-level", "3", "-J", "-joliet-long", "-V", "CDROM", "-o", target}
         For Each entry In boot
             Dim file As String = Path.GetFullPath(entry(1))
             If Not IO.File.Exists(file) OrElse Not file.StartsWith(source & "/") Then Return Fail("could not open boot sector file " & entry(1))
