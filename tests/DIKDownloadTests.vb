@@ -69,6 +69,19 @@ Public Class DIKDownloadTests
     End Sub
 
     <Fact>
+    Sub CancelledFolderChoiceDownloadsNothing()
+        Using app = Start()
+            Dim form = CType(app.Form, Form1)
+            Dim client = CType(GetType(Form1).GetField("_webClient", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form), WebClient)
+            app.DialogPath = Nothing
+            app.Run(Sub() form.BtnDLDIK.PerformClick())
+            Assert.False(client.IsBusy)
+            Assert.True(app.Get(Function() form.BtnDLDIK.Enabled AndAlso Not form.LbChemin.Visible))
+            Assert.False(File.Exists("Deployment_IumKit_x64_SFX.exe"))
+        End Using
+    End Sub
+
+    <Fact>
     Sub NoConnectionDownloadsNothing()
         Dim proxy As IWebProxy = WebRequest.DefaultWebProxy
         WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:9/")
@@ -91,7 +104,7 @@ Public Class DIKDownloadTests
         Using form As New Form1()
             Dim sizes As Long() = {1024, 1536, 5 * 1024 * 1024 + 1, 3L * 1024 * 1024 * 1024 + 1}
             Dim texts = sizes.Select(Function(size) CStr(convert.Invoke(form, New Object() {size}))).ToArray()
-            Assert.Equal({Nothing, "2 Ko", "5 Mo", "3 Go"}, texts)
+            Assert.Equal({"1024 o", "2 Ko", "5 Mo", "3 Go"}, texts)
         End Using
     End Sub
 

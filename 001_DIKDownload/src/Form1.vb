@@ -31,7 +31,7 @@ Public Class Form1
     End Function
 
     Private Function ConvertLen(ByRef fileLen As Long) As String
-        Dim fileSize As String = Nothing
+        Dim fileSize As String = fileLen & " o"
         If fileLen > 1024 Then fileSize = Math.Round(fileLen / 1024) & " Ko"
         If fileLen > 1024 * 1024 Then fileSize = Math.Round((fileLen / (1024 * 1024)), 1) & " Mo"
         If fileLen > 1024 * 1024 * 1024 Then fileSize = Math.Round((fileLen / (1024 * 1024 * 1024)), 1) & " Go"
@@ -51,7 +51,7 @@ Public Class Form1
             PgBar.Value = percentage
             bytesPerSecond = totalBytesReceive * 10000000 / (Date.Now.Ticks - _startTime)
 
-            If bytesPerSecond <> 0 Then
+            If bytesPerSecond <> 0 AndAlso totalFileSize >= 0 Then
                 type = DateInterval.Second
                 span = Math.Round((totalFileSize - totalBytesReceive) / (bytesPerSecond))
                 tCtrlSettings2Update_lblTime.Text = CStr(tCtrlSettings2Update_lblTime.Tag) & DateAdd(type, span, dateAdded)
@@ -71,6 +71,7 @@ Public Class Form1
         If e.Error IsNot Nothing Then
             MsgBox("Une erreur est survenue pendant le téléchargement !" + vbCrLf +
                    "Veuillez réessayer ultérieurement")
+            BtnDLDIK.Enabled = True
             If File.Exists(LbChemin.Text & "\Deployment_IumKit_x64_SFX.exe") Then
                 File.Delete(LbChemin.Text & "\Deployment_IumKit_x64_SFX.exe")
             End If
@@ -116,11 +117,15 @@ Public Class Form1
 
             If SaveDialog.ShowDialog() = DialogResult.OK Then
                 SelectedPath = SaveDialog.SelectedPath
+            Else
+                Return
             End If
 
             If My.Computer.Network.IsAvailable Then
                 Dim downloadLocation As String = Path.Combine(SelectedPath, fileName)
                 _startTime = DateTime.Now.Ticks
+                RemoveHandler _webClient.DownloadProgressChanged, AddressOf webClientDownloadProgressChanged
+                RemoveHandler _webClient.DownloadFileCompleted, AddressOf webClientDownloadFileCompleted
                 AddHandler _webClient.DownloadProgressChanged, AddressOf webClientDownloadProgressChanged
                 AddHandler _webClient.DownloadFileCompleted, AddressOf webClientDownloadFileCompleted
                 _webClient.DownloadFileAsync(New Uri(url), downloadLocation)
@@ -128,7 +133,7 @@ Public Class Form1
 
             LbChemin.Visible = True
             LbChemin.Text = SelectedPath
-            BtnDLDIK.Enabled = False
+            BtnDLDIK.Enabled = Not _webClient.IsBusy
         Else
             MsgBox("Vérifiez votre connexion internet !")
         End If
