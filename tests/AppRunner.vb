@@ -105,6 +105,10 @@ Public NotInheritable Class AppRunner
     End Function
 
     Private Sub AnswerDialogs(state As Object)
+        ' A dialog shown again (the same dialog's window) is answered again.
+        SyncLock Answered
+            Answered.RemoveWhere(Function(dialog) Not dialog.Visible)
+        End SyncLock
         For Each dialog In OpenForms()
 
             Dim kind As String = dialog.GetType().Name
@@ -126,7 +130,9 @@ Public NotInheritable Class AppRunner
             Return
         End If
         Dim owner As Object = Field(dialog, "owner").GetValue(dialog)
-        If DialogPath Is Nothing Then
+        If DialogPath Is Nothing AndAlso TypeOf owner Is FileDialog Then
+            CType(Field(owner, "cancelButton").GetValue(owner), Button).PerformClick()
+        ElseIf DialogPath Is Nothing Then
             dialog.DialogResult = DialogResult.Cancel
         ElseIf TypeOf owner Is FolderBrowserDialog Then
             Field(owner, "selectedPath").SetValue(owner, DialogPath)

@@ -38,6 +38,30 @@ Public Class ExtractionTests
     End Sub
 
     <Fact>
+    Sub CancelledIsoChoiceExtractsNothingAndLetsTheUserChooseAgain()
+        Using p As New SetupPatchium()
+            p.App.DialogPath = p.Folder
+            p.Click(p.Form.BtnBrowsePrjt)
+            p.App.DialogPath = Nothing
+            p.Click(p.Form.BtnBrowseISO)
+            Assert.False(p.App.Get(Function() p.Form.BWorkDecom.IsBusy OrElse p.Form.LbStatus.Text = "Extract OK"))
+            Assert.True(p.App.Get(Function() p.Form.TabControl1.Enabled AndAlso p.Form.BtnBrowseISO.Enabled AndAlso p.Form.BtnBrowsePrjt.Enabled))
+            p.Extract()
+            Assert.True(File.Exists(Path.Combine(p.Release, "sources", "boot.wim")))
+        End Using
+    End Sub
+
+    <Fact>
+    Sub DamagedIsoShowsTheToolsErrorInTheConsole()
+        Using p As New SetupPatchium()
+            Dim damaged As String = Path.Combine(p.Folder, "damaged.iso")
+            File.WriteAllText(damaged, "not an ISO image")
+            p.Extract(damaged)
+            Assert.Contains("Cannot open the file as archive", p.App.Get(Function() p.Form.TxtCons.Text))
+        End Using
+    End Sub
+
+    <Fact>
     Sub IsoFromOneGioIsSizedInGo()
         Using p As New SetupPatchium()
             Dim big As String = Path.Combine(p.Folder, "big.iso")
@@ -60,6 +84,19 @@ Public Class ExtractionTests
             Assert.Equal({"boot.wim", "install.wim", "setup.exe"}, Directory.GetFileSystemEntries(Path.Combine(p.Release, "sources")).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n))
             Assert.Equal({"autounattend.xml", "boot", "efi", "sources"}, Directory.GetFileSystemEntries(p.Release).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n))
             Assert.Contains("<unattend", File.ReadAllText(Path.Combine(p.Release, "autounattend.xml")))
+        End Using
+    End Sub
+
+    <Fact>
+    Sub RemovingUpgradeKeepsSourcesWhenTheInstallImageDoesNotMove()
+        Using p As New SetupPatchium()
+            p.Extract()
+            File.WriteAllText(Path.Combine(p.Release, "tmpinstall.wim"), "left from an earlier run")
+            p.App.Run(Sub() p.Form.CkRemoveUpgrade.Checked = True)
+            p.Click(p.Form.BtnOKInstallSett)
+            Assert.StartsWith("Un fichier de sources n'a pas pu être déplacé", p.App.MessagesText())
+            Assert.True(File.Exists(Path.Combine(p.Release, "sources", "install.wim")))
+            Assert.True(File.Exists(Path.Combine(p.Release, "sources", "boot.wim")))
         End Using
     End Sub
 

@@ -83,6 +83,7 @@ Public Class MountTests
             p.App.Until(Function() p.Form.LbStatus.Text = "Error while unmounting the WIM. Please read the console information.")
             Assert.StartsWith("Make sure there are no open processes in 'Mount'", p.App.MessagesText())
             Assert.True(p.App.Get(Function() p.Form.BtnUNMNT.Enabled))
+            Assert.False(p.App.Get(Function() p.Form.BtnCreateISO.Enabled OrElse p.Form.BtnMNT.Enabled))
             p.App.Run(Sub() p.Form.TxtProjetPath.Text = workArea)
             Unmount(p, save:=False)
         End Using

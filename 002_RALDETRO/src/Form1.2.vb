@@ -122,8 +122,8 @@ Partial Public Class Form1
                 MsgBox("Not tested with your version of Windows! Preferably use Windows 10 21H2 or higher")
         End Select
 
-        ' Projet_path is captured once from the text box here. Later edits of TxtProjetPath do not
-        ' change it.
+        ' Projet_path starts from the text box here; TxtProjetPath_TextChanged keeps it in step with
+        ' later changes.
         Projet_path = TxtProjetPath.Text
     End Sub
 #End Region
@@ -134,12 +134,14 @@ Partial Public Class Form1
 
         Dim myProcess = New System.Diagnostics.Process()
         AddHandler myProcess.OutputDataReceived, AddressOf DisplayOutput
+        AddHandler myProcess.ErrorDataReceived, AddressOf DisplayOutput
 
         myProcess.StartInfo.CreateNoWindow = True
         myProcess.StartInfo.UseShellExecute = False
         ' Tool output is decoded as OEM code page 850 rather than the default encoding, so
         ' accented characters printed by 7z or DISM show correctly in the console box.
         myProcess.StartInfo.StandardOutputEncoding = System.Text.Encoding.GetEncoding(850)
+        myProcess.StartInfo.StandardErrorEncoding = System.Text.Encoding.GetEncoding(850)
         myProcess.StartInfo.RedirectStandardInput = True
         myProcess.StartInfo.RedirectStandardOutput = True
         myProcess.StartInfo.RedirectStandardError = True
@@ -151,6 +153,7 @@ Partial Public Class Form1
         ' the text box from a pool thread.
         myProcess.SynchronizingObject = Me.TxtCons
         myProcess.BeginOutputReadLine()
+        myProcess.BeginErrorReadLine()
 
         Dim mywriter = myProcess.StandardInput
         ' One empty line is sent to standard input so that a tool pausing for Enter carries on
@@ -266,7 +269,7 @@ Partial Public Class Form1
         Select Case _strcombine
             ' Only an exact match with "C:\Windows" is rejected, and the dialog is then reopened
             ' through a recursive call.
-            Case TxtProjetPath.Text
+            Case Prjt.SelectedPath
                 MsgBox("Choisissez un autre emplacement pour la Zone de travail !")
                 Call BtnPrjt_Click(Nothing, Nothing)
         End Select
@@ -299,6 +302,12 @@ Partial Public Class Form1
             ProgressBar1.Style = ProgressBarStyle.Marquee
             ProgressBar1.MarqueeAnimationSpeed = 10
             LbStatus.Text = "Extract ISO Image..."
+        Else
+            TabControl1.Enabled = True
+            CmbLng.Enabled = True
+            BtnBrowsePrjt.Enabled = True
+            BtnBrowseISO.Enabled = True
+            Return
         End If
 
         BWorkDecom.RunWorkerAsync()
@@ -394,7 +403,7 @@ Partial Public Class Form1
         ' "2" the second. The match is on exact lowercase hex text, and an unlisted code leaves
         ' the combo text unchanged.
         JMP1 = Registry.LocalMachine.OpenSubKey("WIM_DEFAULT\Keyboard Layout\Preload")
-        RetPreMier = JMP1.GetValue("1")
+        RetPreMier = JMP1?.GetValue("1")
         If RetPreMier = "0000040c" Then
             ComboLang1.Text = "0000040c " & vbTab & "Français (AZERTY)"
         ElseIf RetPreMier = "00000402" Then
@@ -468,12 +477,12 @@ Partial Public Class Form1
         Else
             'No Found
         End If
-        JMP1.Close()
+        JMP1?.Close()
 
         Dim JMP2 As RegistryKey
         Dim RetPreSecond = ""
         JMP2 = Registry.LocalMachine.OpenSubKey("WIM_DEFAULT\Keyboard Layout\Preload")
-        RetPreSecond = JMP2.GetValue("2")
+        RetPreSecond = JMP2?.GetValue("2")
         If RetPreSecond = "0000040c" Then
             ComboLang2.Text = "0000040c " & vbTab & "Français (AZERTY)"
         ElseIf RetPreSecond = "00000402" Then
@@ -547,7 +556,7 @@ Partial Public Class Form1
         Else
             'No Found
         End If
-        JMP2.Close()
+        JMP2?.Close()
 
         ' The box is checked only when a PENetwork entry exists under RunOnce in the image's
         ' default user hive.

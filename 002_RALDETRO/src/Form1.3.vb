@@ -169,7 +169,7 @@ Partial Public Class Form1
         End If
         ' This runs whatever the first check found. The match is case-insensitive and looks
         ' anywhere in the console text, so any line containing "error" counts. For English output
-        ' the success branch above has already run before this block resets the status and colour.
+        ' the success branch above has already run, so this block also turns off what it enabled.
         If InStr(1, TxtCons.Text, "Error", CompareMethod.Text) > 0 Then
             MsgBox("Make sure there are no open processes in 'Mount' and the registry editor is closed, then try again. The log is in the console.", MsgBoxStyle.Exclamation, "ERROR:")
             TxtCons.BackColor = Color.Maroon
@@ -177,6 +177,9 @@ Partial Public Class Form1
             TabControl1.Enabled = True
             LbStatus.Text = "Error while unmounting the WIM. Please read the console information."
             ProgressBar1.Style = ProgressBarStyle.Blocks
+            GrpVersMnt.Enabled = False
+            BtnCreateISO.Enabled = False
+            BtnMNT.Enabled = False
         End If
     End Sub
 
@@ -239,12 +242,17 @@ Partial Public Class Form1
 
             If Confirm = vbYes Then
                 MsgBox("L'image va être démontée")
-                ' This returns as soon as the unmount worker is started, not when dism finishes.
+                ' This returns as soon as the unmount worker is started, so the ISO waits for dism.
                 BtnUNMNT_Click(Nothing, Nothing)
+                Do While BWorkUNMNT.IsBusy Or BWorkUnMnt_Discard.IsBusy
+                    Application.DoEvents()
+                    Threading.Thread.Sleep(100)
+                Loop
             ElseIf Confirm = vbNo Then
 
             End If
-
+            ' The image is still mounted (No, or the unmount failed): no ISO is built from it.
+            If Me.BtnUNMNT.Enabled Then Return
         End If
         BtnSaveISO_Click(Nothing, Nothing)
 
@@ -354,7 +362,7 @@ Partial Public Class Form1
         Me.TxtDet.Text = Me.StartProc("dism.exe", mon_args)
 
 
-        If Me.TxtDet.Lines.Length > 0 Then
+        If Me.TxtDet.Lines.Length >= 7 Then
             Dim copyarray As String() = New String(Me.TxtDet.Lines.Length - 8) {}
             Array.Copy(Me.TxtDet.Lines, 5, copyarray, 0, Me.TxtDet.Lines.Length - 7)
             Me.TxtDet.Lines = copyarray
@@ -403,7 +411,7 @@ Partial Public Class Form1
         If CkDrivers.Checked = True Then
 
             LbStatus.Text = "Intégration Drivers..."
-            TabControl1.Enabled = False
+            TabControl1.Invoke(Sub() TabControl1.Enabled = False)
             Dim mon_args As String = ""
 
             ' /Recurse also scans subfolders of the chosen folder. /ForceUnsigned lets unsigned
@@ -537,9 +545,10 @@ Partial Public Class Form1
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         ' The image hives are loaded under WIM_SOFTWARE and WIM_SYSTEM, the names BtnUNMNT_Click
         ' later writes to and unloads.
-        Shell("reg load HKEY_LOCAL_MACHINE\WIM_SOFTWARE " & Projet_path & "\MOUNT\Windows\System32\config\SOFTWARE", AppWinStyle.NormalNoFocus, True)
-        Shell("reg load HKEY_LOCAL_MACHINE\WIM_SYSTEM " & Projet_path & "\MOUNT\Windows\System32\config\SYSTEM", AppWinStyle.NormalNoFocus, True)
-        Shell("regedit /s " & Application.StartupPath & "\bin\ATIm.reg", CType(-1, AppWinStyle), False)
+        Shell("reg load HKEY_LOCAL_MACHINE\WIM_SOFTWARE """ & Projet_path & "\MOUNT\Windows\System32\config\SOFTWARE""", AppWinStyle.NormalNoFocus, True)
+        Shell("reg load HKEY_LOCAL_MACHINE\WIM_SYSTEM """ & Projet_path & "\MOUNT\Windows\System32\config\SYSTEM""", AppWinStyle.NormalNoFocus, True)
+        ' The import is waited for, so the hives are unloaded only once it is in them.
+        Shell("regedit /s " & Application.StartupPath & "\bin\ATIm.reg", CType(-1, AppWinStyle), True)
         ' Unloading releases the hive files under MOUNT before any unmount.
         Shell("reg unload HKEY_LOCAL_MACHINE\WIM_SOFTWARE", AppWinStyle.NormalNoFocus, True)
         Shell("reg unload HKEY_LOCAL_MACHINE\WIM_SYSTEM", AppWinStyle.NormalNoFocus, True)

@@ -203,12 +203,15 @@ Partial Public Class Form1
             My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\WIM_DEFAULT\Software\Microsoft\Windows\CurrentVersion\RunOnce", "PENetwork", fichier)
         End If
         If CkPeNet.Checked = False Then
-            ' On Error Resume Next stays in force to the end of this procedure. It absorbs both
-            ' failures of the next line: OpenSubKey returns Nothing when the RunOnce key is
+            ' On Error Resume Next stays in force to the end of this procedure. It absorbs the
+            ' failures of the next lines: OpenSubKey returns Nothing when the RunOnce key is
             ' absent, and DeleteValue throws when there is no PENetwork value. In both cases the
-            ' value is absent afterwards, which is the wanted state.
+            ' value is absent afterwards, which is the wanted state. The key is closed, so it does
+            ' not hold the hive open.
             On Error Resume Next
-            My.Computer.Registry.LocalMachine.OpenSubKey("WIM_DEFAULT\Software\Microsoft\Windows\CurrentVersion\RunOnce", True).DeleteValue("PENetwork")
+            Dim runOnce As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("WIM_DEFAULT\Software\Microsoft\Windows\CurrentVersion\RunOnce", True)
+            runOnce.DeleteValue("PENetwork")
+            runOnce.Close()
         End If
 
         TxtCons.Text = TxtCons.Text & Environment.NewLine & " "
@@ -219,7 +222,8 @@ Partial Public Class Form1
     ''' <summary>
     ''' Sound off is stored by renaming Windows\Media\Startup.mp3 inside the mounted image to
     ''' Startup.mp3.raldetro. Sound on renames it back. Each rename is a copy followed by a delete of
-    ''' the source, and On Error Resume Next stays active for the rest of the procedure.
+    ''' the source once the copy is there, and On Error Resume Next stays active for the rest of the
+    ''' procedure.
     ''' </summary>
     Private Sub BtnAutresOK_Click(sender As Object, e As EventArgs) Handles BtnAutresOK.Click
         If CkSoundBoot.Checked = True Then
@@ -229,13 +233,13 @@ Partial Public Class Form1
             On Error Resume Next
             FileCopy(Projet_path & "\MOUNT\Windows\Media\Startup.mp3.raldetro", Projet_path & "\MOUNT\Windows\Media\Startup.mp3")
             On Error Resume Next
-            System.IO.File.Delete(Projet_path & "\MOUNT\Windows\Media\Startup.mp3.raldetro")
+            If File.Exists(Projet_path & "\MOUNT\Windows\Media\Startup.mp3") Then System.IO.File.Delete(Projet_path & "\MOUNT\Windows\Media\Startup.mp3.raldetro")
         End If
         If CkSoundBoot.Checked = False Then
             On Error Resume Next
             FileCopy(Projet_path & "\MOUNT\Windows\Media\Startup.mp3", Projet_path & "\MOUNT\Windows\Media\Startup.mp3.raldetro")
             On Error Resume Next
-            System.IO.File.Delete(Projet_path & "\MOUNT\Windows\Media\Startup.mp3")
+            If File.Exists(Projet_path & "\MOUNT\Windows\Media\Startup.mp3.raldetro") Then System.IO.File.Delete(Projet_path & "\MOUNT\Windows\Media\Startup.mp3")
         End If
 
         TxtCons.Text = TxtCons.Text & Environment.NewLine & " "
@@ -252,6 +256,8 @@ Partial Public Class Form1
     End Sub
 
     Private Sub BtnIntegPatch_Click(sender As Object, e As EventArgs) Handles BtnIntegPatch.Click
+        ' A click while the worker still runs does nothing.
+        If BW_AriumUpdate.IsBusy Then Return
         ' The chosen package path goes into TxtISO, which is where the background worker is
         ' expected to read it.
         If (OpenFileAriumUpdate.ShowDialog() = Windows.Forms.DialogResult.OK) Then
@@ -259,10 +265,9 @@ Partial Public Class Form1
             ' This value does not last: the TxtProjet.TextChanged handler replaces it at once with
             ' TxtProjetPath plus "\Release".
             TxtProjet.Text = Projet_path & "\" & Path.GetFileNameWithoutExtension(OpenISO.SafeFileName)
+        Else
+            Return
         End If
-        ' This call runs whether or not the dialog returned OK, so after a cancel the worker uses
-        ' whatever TxtISO already held. RunWorkerAsync throws InvalidOperationException if the
-        ' worker is still busy from an earlier click.
         BW_AriumUpdate.RunWorkerAsync()
         LbStatus.Text = "Décompression en cours. Veuillez patienter..."
     End Sub

@@ -10,7 +10,7 @@ Partial Public Class Form1
 
     Private Sub BW_AriumUpdate_DoWork(sender As Object, e As DoWorkEventArgs) Handles BW_AriumUpdate.DoWork
         Dim Args As String = ""
-        Args = " x -y" & " " & Chr(34) & OpenFileAriumUpdate.FileName & Chr(34) & " " & Chr(45) & "o" & Chr(34) & TxtProjetPath.Text & "\" & Chr(34)
+        Args = " x -y" & " " & Chr(34) & OpenFileAriumUpdate.FileName & Chr(34) & " " & Chr(45) & "o" & Chr(34) & Projet_path & "\" & Chr(34)
         TxtCons.Text = StartProcess(Application.StartupPath & "\bin\7z.exe", Args)
         LbStatus.Text = "Décompression terminée."
 
@@ -43,6 +43,9 @@ Partial Public Class Form1
             On Error Resume Next
             My.Computer.FileSystem.MoveDirectory(Projet_path & "\Release\sources\$OEM$", Projet_path & "\Release\tmp$OEM$")
             Thread.Sleep(1000)
+            ' What is still in sources failed to move, so sources is not emptied below.
+            Dim moveFailed As Boolean = File.Exists(Projet_path & "\Release\sources\install.wim") OrElse File.Exists(Projet_path & "\Release\sources\install.esd") OrElse
+                File.Exists(Projet_path & "\Release\sources\setup.exe") OrElse File.Exists(Projet_path & "\Release\sources\ei.cfg") OrElse Directory.Exists(Projet_path & "\Release\sources\$OEM$")
 
             My.Computer.FileSystem.CopyFile(Application.StartupPath & "\bin\autounattend.xml", Projet_path & "\Release\autounattend.xml", True)
 
@@ -53,13 +56,17 @@ Partial Public Class Form1
             System.IO.Directory.Delete(myFolder, True)
 
             My.Computer.FileSystem.DeleteFile(Projet_path & "\Release\setup.exe")
-            For Each foldertodelete In Directory.GetDirectories(Projet_path & "\Release\sources")
-                Directory.Delete(foldertodelete, True)
-            Next
+            If moveFailed Then
+                MsgBox("Un fichier de sources n'a pas pu être déplacé : les fichiers de mise à niveau y restent.", MsgBoxStyle.Exclamation, "Setup Patchium")
+            Else
+                For Each foldertodelete In Directory.GetDirectories(Projet_path & "\Release\sources")
+                    Directory.Delete(foldertodelete, True)
+                Next
 
-            For Each filetodelete In Directory.GetFiles(Projet_path & "\Release\sources")
-                File.Delete(filetodelete)
-            Next
+                For Each filetodelete In Directory.GetFiles(Projet_path & "\Release\sources")
+                    File.Delete(filetodelete)
+                Next
+            End If
 
             'restore ms files
             Thread.Sleep(1500)
@@ -79,7 +86,7 @@ Partial Public Class Form1
             LbStatus.Text = "Nettoyage fichiers mise à niveau terminé"
         End If
         If CkdispAllEd.Checked = True Then
-            My.Computer.FileSystem.CopyFile(Application.StartupPath & "\bin\EI.CFG", Projet_path & "\Release\sources\EI.CFG")
+            My.Computer.FileSystem.CopyFile(Application.StartupPath & "\bin\EI.CFG", Projet_path & "\Release\sources\EI.CFG", True)
             TxtCons.Text = TxtCons.Text & Environment.NewLine & "Ajout ei.cfg"
             LbStatus.Text = "Ajout ei.cfg terminé"
         End If
@@ -109,6 +116,7 @@ Partial Public Class Form1
                 My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\WIM_SYSTEM\Setup\LabConfig", "BypassCPUCheck", 0)
                 My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\WIM_SYSTEM\Setup\LabConfig", "BypassRAMCheck", 0)
                 My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\WIM_SYSTEM\Setup\LabConfig", "BypassStorageCheck", 0)
+                My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\WIM_SYSTEM\Setup\MoSetup", "AllowUpgradesWithUnsupportedTPMOrCPU", 0)
             End If
         End If
         TxtCons.Text = TxtCons.Text & Environment.NewLine & " "
@@ -128,7 +136,7 @@ Partial Public Class Form1
         If File.Exists(Projet_path & "\Release\sources\$OEM$\$$\Setup\Scripts\setupcomplete.cmd") Then
 
 
-            MessageBox.Show("Your disk image (iso) is already customized.", "Setup Patchium: UPGRADE with user intervention", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Invoke(Sub() MessageBox.Show("Your disk image (iso) is already customized.", "Setup Patchium: UPGRADE with user intervention", MessageBoxButtons.OK, MessageBoxIcon.Exclamation))
 
         End If
 
@@ -178,8 +186,10 @@ Partial Public Class Form1
 
         TxtCons.Text = TxtCons.Text & Environment.NewLine & " "
 
-        BtnAddIumOOBE.Enabled = False
-        BtnIntATImage.Enabled = False
+        Invoke(Sub()
+                   BtnAddIumOOBE.Enabled = False
+                   BtnIntATImage.Enabled = False
+               End Sub)
 
     End Sub
 

@@ -48,6 +48,6 @@ Partial Public Class Form1
     ''' the form stops repainting and ignores input until it returns. Called from a
     ''' BackgroundWorker's DoWork, only that worker waits.
     ''' </summary>
-    Private Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Long)
+    Private Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
 
 End Class

@@ -59,5 +59,6 @@ Module Language
 
             If XXX.Name = "LbAboutDes" Then Form1.LbAboutDes.Text = XXX.ReadInnerXml.ToString
         End While
+        XXX.Close()
     End Sub
 End Module

@@ -29,21 +29,21 @@ Module Program
     End Function
 
     ''' <summary>
-    ''' Runs a program of this machine and writes all it prints, standard error too, to standard
-    ''' output, since the callers read only that. Returns its exit code.
+    ''' Runs a program of this machine and writes what it prints to this program's standard output
+    ''' and standard error, or collects both in output. Returns its exit code.
     ''' </summary>
     Function HandOn(program As String, args As IEnumerable(Of String), Optional output As Text.StringBuilder = Nothing) As Integer
         Dim info As New ProcessStartInfo(program, String.Join(" ", args.Select(AddressOf Quote))) With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
-        Dim sink As Action(Of String) = Sub(line)
-                                            If line Is Nothing Then Return
-                                            SyncLock info
-                                                If output Is Nothing Then Console.WriteLine(line) Else output.AppendLine(line)
-                                            End SyncLock
-                                        End Sub
+        Dim sink As Action(Of String, IO.TextWriter) = Sub(line, stream)
+                                                          If line Is Nothing Then Return
+                                                          SyncLock info
+                                                              If output Is Nothing Then stream.WriteLine(line) Else output.AppendLine(line)
+                                                          End SyncLock
+                                                      End Sub
         Using p As Process = Process.Start(info)
-            AddHandler p.OutputDataReceived, Sub(s, e) sink(e.Data)
-            AddHandler p.ErrorDataReceived, Sub(s, e) sink(e.Data)
+            AddHandler p.OutputDataReceived, Sub(s, e) sink(e.Data, Console.Out)
+            AddHandler p.ErrorDataReceived, Sub(s, e) sink(e.Data, Console.Error)
             p.BeginOutputReadLine()
             p.BeginErrorReadLine()
             p.WaitForExit()
