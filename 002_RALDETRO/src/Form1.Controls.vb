@@ -1,6 +1,67 @@
 Partial Class Form1
     Inherits System.Windows.Forms.Form
 
+    Friend WithEvents BtnBrowseISO As Button
+    Friend WithEvents TxtProjet As TextBox
+    Friend WithEvents TxtISO As TextBox
+    Friend WithEvents BtnDecompISO As Button
+    Friend WithEvents LbChoosIso As Label
+    Friend WithEvents LbDestUnzip As Label
+    Friend WithEvents BWorkDecom As System.ComponentModel.BackgroundWorker
+    Friend WithEvents OpenISO As OpenFileDialog
+    Friend WithEvents BWorkMNT As System.ComponentModel.BackgroundWorker
+    Friend WithEvents Label5 As Label
+    Friend WithEvents TxtBTravail As TextBox
+    Friend WithEvents BWorkUNMNT As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BtnCreateISO As Button
+    Friend WithEvents TxtLABEL As TextBox
+    Friend WithEvents Label7 As Label
+    Friend WithEvents Label8 As Label
+    Friend WithEvents TxtNameISO As TextBox
+    Friend WithEvents Label9 As Label
+    Friend WithEvents TxtEMPL_ISO As TextBox
+    Friend WithEvents ProgressBar1 As ProgressBar
+    Friend WithEvents TabControl1 As TabControl
+    Friend WithEvents TabAcc As TabPage
+    Friend WithEvents LbStatus As Label
+    Friend WithEvents BWorkActiv As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BKWorkDelVers As System.ComponentModel.BackgroundWorker
+    Friend WithEvents PictureBox1 As PictureBox
+    Friend WithEvents TxtCons As TextBox
+    Friend WithEvents BWorkCiso As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BtnSaveISO As Button
+    Friend WithEvents TxtDet As WorkerTextBox
+    Friend WithEvents TxtProjetPath As TextBox
+    Friend WithEvents LbChoosWorkDir As Label
+    Friend WithEvents BtnBrowsePrjt As Button
+    Friend WithEvents Prjt As FolderBrowserDialog
+    Friend WithEvents TabAbout As TabPage
+    Friend WithEvents GrpIsoC As GroupBox
+    Friend WithEvents CkDelZT_IsoC As CheckBox
+    Friend WithEvents GrpCloseApp As GroupBox
+    Friend WithEvents CkDelZT_ClApps As CheckBox
+    Friend WithEvents TabInt As TabPage
+    Friend WithEvents BtnIntegDrivers As Button
+    Friend WithEvents CkDrivers As CheckBox
+    Friend WithEvents BtnDrivers As Button
+    Friend WithEvents Label14 As Label
+    Friend WithEvents TxtDrivers As TextBox
+    Friend WithEvents FolderDrivers As FolderBrowserDialog
+    Friend WithEvents GrpDrivers As GroupBox
+    Friend WithEvents LbInfInteg As Label
+    Friend WithEvents BWorkINTEG As System.ComponentModel.BackgroundWorker
+    Friend WithEvents FolderMSU As FolderBrowserDialog
+    Friend WithEvents LbSizeIso As Label
+    Friend WithEvents BWorkDet As System.ComponentModel.BackgroundWorker
+    Friend WithEvents TabMnt As TabPage
+    Friend WithEvents GrpPE As GroupBox
+    Friend WithEvents BtnMNT As Button
+    Friend WithEvents BtnUNMNT As Button
+    Friend WithEvents GrpVersMnt As GroupBox
+    Friend WithEvents Rd1ED As RadioButton
+    Friend WithEvents N_INDEX As Label
+    Friend WithEvents Label1 As Label
+    Friend WithEvents Rd86 As RadioButton
     Friend WithEvents Rd64 As System.Windows.Forms.RadioButton
     Friend WithEvents TxtMOUNT As System.Windows.Forms.TextBox
     Friend WithEvents Label6 As System.Windows.Forms.Label
