@@ -34,7 +34,7 @@ Public Class DIKDownloadTests
             Assert.Equal(New FileInfo(Path.Combine(Folder, "Deployment_IumKit_x64_SFX.exe")).Length,
                          New FileInfo("../../../../stubs/bin/Deployment_IumKit_x64_SFX.exe").Length)
             Assert.Equal(100, app.Get(Function() form.PgBar.Value))
-            Assert.Matches("^Temps restant - \d\d:\d\d:\d\d$", app.Get(Function() form.tCtrlSettings2Update_lblTime.Text))
+            Assert.Matches("^Temps restant - \d\d:\d\d:\d\d$", app.Get(Function() form.LbTempsRestant.Text))
             Assert.Matches("^\d+ Ko / \d+ Ko \([\d,.]+ [KMG]o/s\)$", app.Get(Function() form.LbProgression.Text))
             Assert.False(app.Get(Function() form.BtnDLDIK.Enabled))
         End Using

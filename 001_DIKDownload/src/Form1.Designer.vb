@@ -30,7 +30,7 @@ Partial Class Form1
         Me.CkLauncher = New System.Windows.Forms.CheckBox()
         Me.BtnDLDIK = New System.Windows.Forms.Button()
         Me.LbProgression = New System.Windows.Forms.Label()
-        Me.tCtrlSettings2Update_lblTime = New System.Windows.Forms.Label()
+        Me.LbTempsRestant = New System.Windows.Forms.Label()
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -111,16 +111,16 @@ Partial Class Form1
         Me.LbProgression.Text = "Progression"
         Me.LbProgression.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
-        'tCtrlSettings2Update_lblTime
+        'LbTempsRestant
         '
-        Me.tCtrlSettings2Update_lblTime.AutoSize = True
-        Me.tCtrlSettings2Update_lblTime.ForeColor = System.Drawing.Color.Gray
-        Me.tCtrlSettings2Update_lblTime.Location = New System.Drawing.Point(3, 232)
-        Me.tCtrlSettings2Update_lblTime.Name = "tCtrlSettings2Update_lblTime"
-        Me.tCtrlSettings2Update_lblTime.Size = New System.Drawing.Size(151, 17)
-        Me.tCtrlSettings2Update_lblTime.TabIndex = 61
-        Me.tCtrlSettings2Update_lblTime.Tag = "Temps restant - "
-        Me.tCtrlSettings2Update_lblTime.Text = "Temps restant - 00:00:00"
+        Me.LbTempsRestant.AutoSize = True
+        Me.LbTempsRestant.ForeColor = System.Drawing.Color.Gray
+        Me.LbTempsRestant.Location = New System.Drawing.Point(3, 232)
+        Me.LbTempsRestant.Name = "LbTempsRestant"
+        Me.LbTempsRestant.Size = New System.Drawing.Size(151, 17)
+        Me.LbTempsRestant.TabIndex = 61
+        Me.LbTempsRestant.Tag = "Temps restant - "
+        Me.LbTempsRestant.Text = "Temps restant - 00:00:00"
         '
         'Form1
         '
@@ -128,7 +128,7 @@ Partial Class Form1
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(42, Byte), Integer), CType(CType(42, Byte), Integer), CType(CType(50, Byte), Integer))
         Me.ClientSize = New System.Drawing.Size(816, 258)
-        Me.Controls.Add(Me.tCtrlSettings2Update_lblTime)
+        Me.Controls.Add(Me.LbTempsRestant)
         Me.Controls.Add(Me.LbProgression)
         Me.Controls.Add(Me.BtnDLDIK)
         Me.Controls.Add(Me.CkLauncher)
@@ -158,5 +158,5 @@ Partial Class Form1
     Friend WithEvents CkLauncher As CheckBox
     Friend WithEvents BtnDLDIK As Button
     Friend WithEvents LbProgression As Label
-    Friend WithEvents tCtrlSettings2Update_lblTime As Label
+    Friend WithEvents LbTempsRestant As Label
 End Class

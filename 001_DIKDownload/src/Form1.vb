@@ -54,7 +54,7 @@ Public Class Form1
             If bytesPerSecond <> 0 AndAlso totalFileSize >= 0 Then
                 type = DateInterval.Second
                 span = Math.Round((totalFileSize - totalBytesReceive) / (bytesPerSecond))
-                tCtrlSettings2Update_lblTime.Text = CStr(tCtrlSettings2Update_lblTime.Tag) & DateAdd(type, span, dateAdded)
+                LbTempsRestant.Text = CStr(LbTempsRestant.Tag) & DateAdd(type, span, dateAdded)
                 LbProgression.Text = ConvertLen(totalBytesReceive) & CStr(LbProgression.Tag) &
                         ConvertLen(totalFileSize) & " (" & ConvertLen(bytesPerSecond) & "/s)"
             End If
