@@ -19,7 +19,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub CkDisableUpgrade_CheckedChanged(sender As Object, e As EventArgs) Handles CkRemoveUpgrade.CheckedChanged
+    Private Sub CkRemoveUpgrade_CheckedChanged(sender As Object, e As EventArgs) Handles CkRemoveUpgrade.CheckedChanged
         If CkRemoveUpgrade.Checked = True Then
             CkUpgradeW11.Enabled = False
             CkUpgradeW11.Checked = False
@@ -131,7 +131,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub BW_Mikit_DoWork(sender As Object, e As DoWorkEventArgs) Handles BW_AddIumOOBE.DoWork
+    Private Sub BW_AddIumOOBE_DoWork(sender As Object, e As DoWorkEventArgs) Handles BW_AddIumOOBE.DoWork
 
         If File.Exists(Projet_path & "\Release\sources\$OEM$\$$\Setup\Scripts\setupcomplete.cmd") Then
 

@@ -258,7 +258,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub BtnPrjt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBrowsePrjt.Click
+    Private Sub BtnBrowsePrjt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBrowsePrjt.Click
 
         If (Prjt.ShowDialog() = DialogResult.OK) Then
             ' The working area is always a Setuppi_Temp subfolder of the chosen folder.
@@ -271,11 +271,11 @@ Partial Public Class Form1
             ' through a recursive call.
             Case Prjt.SelectedPath
                 MsgBox("Choisissez un autre emplacement pour la Zone de travail !")
-                Call BtnPrjt_Click(Nothing, Nothing)
+                Call BtnBrowsePrjt_Click(Nothing, Nothing)
         End Select
     End Sub
 
-    Private Sub BtnISO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBrowseISO.Click
+    Private Sub BtnBrowseISO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnBrowseISO.Click
         TabControl1.Enabled = False
         CmbLng.Enabled = False
         Dim Size As Int64
@@ -397,13 +397,13 @@ Partial Public Class Form1
         Shell("reg load HKEY_LOCAL_MACHINE\WIM_SOFTWARE """ & Projet_path & "\MOUNT\Windows\System32\config\SOFTWARE""", AppWinStyle.NormalNoFocus, True)
         Shell("reg load HKEY_LOCAL_MACHINE\WIM_SYSTEM """ & Projet_path & "\MOUNT\Windows\System32\config\SYSTEM""", AppWinStyle.NormalNoFocus, True)
 
-        Dim JMP1 As RegistryKey
+        Dim PreloadKey1 As RegistryKey
         Dim RetPreMier = ""
         ' Preload value "1" holds the first keyboard layout of the image's default user and value
         ' "2" the second. The match is on exact lowercase hex text, and an unlisted code leaves
         ' the combo text unchanged.
-        JMP1 = Registry.LocalMachine.OpenSubKey("WIM_DEFAULT\Keyboard Layout\Preload")
-        RetPreMier = JMP1?.GetValue("1")
+        PreloadKey1 = Registry.LocalMachine.OpenSubKey("WIM_DEFAULT\Keyboard Layout\Preload")
+        RetPreMier = PreloadKey1?.GetValue("1")
         If RetPreMier = "0000040c" Then
             ComboLang1.Text = "0000040c " & vbTab & "Français (AZERTY)"
         ElseIf RetPreMier = "00000402" Then
@@ -477,12 +477,12 @@ Partial Public Class Form1
         Else
             'No Found
         End If
-        JMP1?.Close()
+        PreloadKey1?.Close()
 
-        Dim JMP2 As RegistryKey
+        Dim PreloadKey2 As RegistryKey
         Dim RetPreSecond = ""
-        JMP2 = Registry.LocalMachine.OpenSubKey("WIM_DEFAULT\Keyboard Layout\Preload")
-        RetPreSecond = JMP2?.GetValue("2")
+        PreloadKey2 = Registry.LocalMachine.OpenSubKey("WIM_DEFAULT\Keyboard Layout\Preload")
+        RetPreSecond = PreloadKey2?.GetValue("2")
         If RetPreSecond = "0000040c" Then
             ComboLang2.Text = "0000040c " & vbTab & "Français (AZERTY)"
         ElseIf RetPreSecond = "00000402" Then
@@ -556,7 +556,7 @@ Partial Public Class Form1
         Else
             'No Found
         End If
-        JMP2?.Close()
+        PreloadKey2?.Close()
 
         ' The box is checked only when a PENetwork entry exists under RunOnce in the image's
         ' default user hive.

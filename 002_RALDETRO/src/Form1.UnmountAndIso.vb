@@ -235,7 +235,7 @@ Partial Public Class Form1
         System.Diagnostics.Process.Start("notepad.exe", TxtProjet.Text & "\autounattend.xml")
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCreateISO.Click
+    Private Sub BtnCreateISO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCreateISO.Click
 
         If Me.BtnUNMNT.Enabled = True Then
             Dim Confirm As Long = CInt(MsgBox("Une image est actuellement montée, avant de continuer, vous devez la démonter. Démonter ?" & TxtMOUNT.Text & "\", vbYesNo, "Ium PE Modder"))
@@ -388,7 +388,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub BtnInteg_Click(sender As Object, e As EventArgs) Handles BtnIntegDrivers.Click
+    Private Sub BtnIntegDrivers_Click(sender As Object, e As EventArgs) Handles BtnIntegDrivers.Click
 
         TabControl1.Enabled = False
         BtnMNT.Enabled = False
