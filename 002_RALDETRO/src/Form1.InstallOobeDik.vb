@@ -6,11 +6,9 @@ Imports System.ComponentModel
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    'Requise par le Concepteur Windows Form
-
     Private Sub BW_AriumUpdate_DoWork(sender As Object, e As DoWorkEventArgs) Handles BW_AriumUpdate.DoWork
         Dim Args As String = ""
-        Args = " x -y" & " " & Chr(34) & OpenFileAriumUpdate.FileName & Chr(34) & " " & Chr(45) & "o" & Chr(34) & Projet_path & "\" & Chr(34)
+        Args = " x -y """ & OpenFileAriumUpdate.FileName & """ -o""" & Projet_path & "\"""
         TxtCons.Text = StartProcess(Application.StartupPath & "\bin\7z.exe", Args)
         LbStatus.Text = "Décompression terminée."
 
@@ -207,7 +205,6 @@ Partial Public Class Form1
 
     Private Sub BtnAddDIK_Click(sender As Object, e As EventArgs) Handles BtnAddDIK.Click
         If IsConnectionAvailable() = True Then
-            Dim FBD As New Windows.Forms.FolderBrowserDialog
             Dim PathDIK As String = ""
             Dim Namefile As String = "Deployment_IumKit_x64_SFX.exe"
             Dim MyDestinationUri As String = "https://www.deploykit.example/downloads/Deployment_IumKit_x64_SFX.exe"

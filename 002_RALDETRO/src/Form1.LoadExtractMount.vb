@@ -76,12 +76,6 @@ Partial Public Class Form1
         End If
 
         'Version du titre de la fenêtre principale via le manifest
-        Dim verappli As String
-        If My.Application.Info.Title <> "" Then
-            verappli = My.Application.Info.Version.ToString
-        Else
-            verappli = System.IO.Path.GetFileNameWithoutExtension(My.Application.Info.AssemblyName)
-        End If
         Me.Text = String.Format("Setup Patchium {0}", My.Application.Info.Version.ToString)
 
         TxtCons.Text &= Environment.NewLine & My.Computer.Info.OSFullName
@@ -265,8 +259,7 @@ Partial Public Class Form1
             TxtProjetPath.Text = Prjt.SelectedPath & "\Setuppi_Temp"
         End If
 
-        Dim _strcombine As String = "C:\Windows"
-        Select Case _strcombine
+        Select Case "C:\Windows"
             ' Only an exact match with "C:\Windows" is rejected, and the dialog is then reopened
             ' through a recursive call.
             Case Prjt.SelectedPath
@@ -280,7 +273,7 @@ Partial Public Class Form1
         CmbLng.Enabled = False
         Dim Size As Int64
         Dim SizeUnit As String
-        TxtMOUNT.Text = (CStr(Projet_path)) & "\MOUNT"
+        TxtMOUNT.Text = Projet_path & "\MOUNT"
         CkDelZT_IsoC.Checked = True
         BtnBrowsePrjt.Enabled = False
         BtnBrowseISO.Enabled = False
@@ -298,7 +291,7 @@ Partial Public Class Form1
                 Size = Size / 1024 ^ 3
             End If
             LbSizeIso.Text = "Size ISO ~ " & Size & " " & SizeUnit
-            TxtProjet.Text = (CStr(Projet_path)) & "\" & System.IO.Path.GetFileNameWithoutExtension(OpenISO.SafeFileName)
+            TxtProjet.Text = Projet_path & "\" & System.IO.Path.GetFileNameWithoutExtension(OpenISO.SafeFileName)
             ProgressBar1.Style = ProgressBarStyle.Marquee
             ProgressBar1.MarqueeAnimationSpeed = 10
             LbStatus.Text = "Extract ISO Image..."
@@ -315,11 +308,10 @@ Partial Public Class Form1
 
     Private Sub BWorkDecom_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BWorkDecom.DoWork
         Dim Args_Extract As String = ""
-        ' GetFileNameWithoutExtension("Release") is just "Release", so the ISO is extracted into
-        ' Projet_path\Release. The -y switch answers every prompt with yes, so files already there
-        ' are overwritten without asking.
-        Args_Extract = " x -y """ & OpenISO.FileName & """ -o""" & Projet_path & "\" & System.IO.Path.GetFileNameWithoutExtension("Release") & """"
-        TxtCons.Text = StartProcess(Application.StartupPath & "\bin\" & "7z.exe", Args_Extract)
+        ' The ISO is extracted into Projet_path\Release. The -y switch answers every prompt with yes,
+        ' so files already there are overwritten without asking.
+        Args_Extract = " x -y """ & OpenISO.FileName & """ -o""" & Projet_path & "\Release"""
+        TxtCons.Text = StartProcess(Application.StartupPath & "\bin\7z.exe", Args_Extract)
         ' The detection worker starts only once 7z.exe has exited.
         BWorkDet.RunWorkerAsync()
         ' Invoke runs EnableCTRL on the UI thread. The string argument is not used.

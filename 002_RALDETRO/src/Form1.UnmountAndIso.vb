@@ -238,7 +238,7 @@ Partial Public Class Form1
     Private Sub BtnCreateISO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCreateISO.Click
 
         If Me.BtnUNMNT.Enabled = True Then
-            Dim Confirm As Long = CInt(MsgBox("Une image est actuellement montée, avant de continuer, vous devez la démonter. Démonter ?" & TxtMOUNT.Text & "\", vbYesNo, "Ium PE Modder"))
+            Dim Confirm As MsgBoxResult = MsgBox("Une image est actuellement montée, avant de continuer, vous devez la démonter. Démonter ?" & TxtMOUNT.Text & "\", vbYesNo, "Ium PE Modder")
 
             If Confirm = vbYes Then
                 MsgBox("L'image va être démontée")
@@ -334,18 +334,18 @@ Partial Public Class Form1
     End Sub
 
     Public Sub TxtNameISO_Key(sender As System.Object, e As KeyPressEventArgs) Handles TxtNameISO.KeyPress
-        ' Char 32 is a space; swapping it for Chr(0) drops the key. Pasted text does not raise
+        ' Swapping a space for the null character drops the key. Pasted text does not raise
         ' KeyPress, so it can still bring spaces in.
-        If e.KeyChar = Convert.ToChar(32) Then
+        If e.KeyChar = " "c Then
             MsgBox("Espace interdit", MsgBoxStyle.Critical, "Nom de l'ISO")
-            e.KeyChar = Convert.ToChar(0)
+            e.KeyChar = ControlChars.NullChar
         End If
     End Sub
 
     Public Sub TxtLABEL_Key(sender As System.Object, e As KeyPressEventArgs) Handles TxtLABEL.KeyPress
-        If e.KeyChar = Convert.ToChar(32) Then
+        If e.KeyChar = " "c Then
             MsgBox("Espace interdit", MsgBoxStyle.Critical, "Label de l'ISO")
-            e.KeyChar = Convert.ToChar(0)
+            e.KeyChar = ControlChars.NullChar
         End If
     End Sub
 
@@ -419,7 +419,7 @@ Partial Public Class Form1
             mon_args = " /Image:""" & Projet_path & "\MOUNT"" /Add-Driver /Driver:""" & TxtDrivers.Text & """ /Recurse /ForceUnsigned"
             TxtCons.Text = StartProcess("dism.exe", mon_args)
 
-            Me.Sleep(5000)
+            Sleep(5000)
 
         End If
 
