@@ -207,7 +207,7 @@ Partial Public Class Form1
         If IsConnectionAvailable() = True Then
             Dim PathDIK As String = ""
             Dim Namefile As String = "Deployment_IumKit_x64_SFX.exe"
-            Dim MyDestinationUri As String = "https://www.deploykit.example/downloads/Deployment_IumKit_x64_SFX.exe"
+            Dim MySourceUri As String = "https://www.deploykit.example/downloads/Deployment_IumKit_x64_SFX.exe"
             PathDIK = Projet_path & "\Release\sources\$OEM$\$1\install\"
             If My.Computer.Network.IsAvailable Then
                 LbStatus.Text = "Ajout Setup DIK"
@@ -218,7 +218,7 @@ Partial Public Class Form1
                     ProgressBar1.Style = ProgressBarStyle.Marquee
                     ProgressBar1.MarqueeAnimationSpeed = 10
                     Dim MyDestinationFilePath As String = Path.Combine(PathDIK, Namefile)
-                    wClient.DownloadFileAsync(New Uri(MyDestinationUri), MyDestinationFilePath)
+                    wClient.DownloadFileAsync(New Uri(MySourceUri), MyDestinationFilePath)
                 End If
 
             End If
