@@ -231,10 +231,10 @@ Partial Public Class Form1
     End Sub
     Private Sub wClient_DownloadFileCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs) Handles wClient.DownloadFileCompleted
         ProgressBar1.Style = ProgressBarStyle.Continuous
+        Dim DIKSFX_exe As String = Projet_path & "\Release\sources\$OEM$\$1\install\Deployment_IumKit_x64_SFX.exe"
         If e.Cancelled OrElse e.Error IsNot Nothing Then
-            Dim IncompleteFile As String = Projet_path & "\Release\sources\$OEM$\$1\install\Deployment_IumKit_x64_SFX.exe"
             Try
-                If File.Exists(IncompleteFile) Then File.Delete(IncompleteFile)
+                If File.Exists(DIKSFX_exe) Then File.Delete(DIKSFX_exe)
             Catch ex As IOException
             Catch ex As UnauthorizedAccessException
             End Try
@@ -247,7 +247,6 @@ Partial Public Class Form1
         Threading.Thread.Sleep(1300)
 
         LbStatus.Text = "Decompress"
-        Dim DIKSFX_exe As String = Projet_path & "\Release\sources\$OEM$\$1\install\Deployment_IumKit_x64_SFX.exe"
         Dim p As System.Diagnostics.Process
         ' The program's path is given with this system's separators: Mono reads "\$" in it as "$".
         p = System.Diagnostics.Process.Start(DIKSFX_exe.Replace("\"c, IO.Path.DirectorySeparatorChar), "-y")
